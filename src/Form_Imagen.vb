@@ -1,0 +1,28 @@
+Public Class Form_Imagen
+    Dim x As Integer
+    Private Sub Form_Imagen_Closed(sender As Object, e As EventArgs) Handles Me.Closed
+        MyBase.Dispose()
+
+    End Sub
+
+    Private Sub Form_Imagen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If PictureBox1.Width > 1000 Then
+            ' Keeps the aspect ratio: 2000x1200 becomes 1000x600.
+            x = (PictureBox1.Height * 1000) / PictureBox1.Width
+            ' Needed so the image fills the smaller box.
+            PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
+            PictureBox1.Width = 1000
+            PictureBox1.Height = x
+            Me.CenterToScreen()
+        End If
+
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        Me.Close()
+    End Sub
+End Class

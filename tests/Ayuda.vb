@@ -1,0 +1,53 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Module Ayuda
+    Public Const BELTAZO As String = "HKEY_CURRENT_USER\Software\BELTAZO"
+
+    Function Formularios() As Global.DorvaDex.My.MyProject.MyForms
+        Return Global.DorvaDex.My.MyProject.Forms
+    End Function
+
+    Sub Sql(texto As String)
+        Using bbdd As New MySqlConnection("server=db.example;user id=track;password=<password>;database=rfactor_control")
+            bbdd.Open()
+            Dim sql As New MySqlCommand(texto, bbdd)
+            sql.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Function Contar(texto As String) As Long
+        Using bbdd As New MySqlConnection("server=db.example;user id=track;password=<password>;database=rfactor_control")
+            bbdd.Open()
+            Return New MySqlCommand(texto, bbdd).ExecuteScalar()
+        End Using
+    End Function
+
+    ' Answers each modal window (InputBox, MsgBox) that opens, in turn: its text box takes the answer, then its first button.
+    Sub Responder(ParamArray respuestas As String())
+        Dim cola As New Queue(Of String)(respuestas)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                               If f Is Nothing Then Exit Sub
+                               Dim texto = cola.Dequeue()
+                               For Each caja In f.Controls.OfType(Of TextBox)()
+                                   caja.Text = texto
+                               Next
+                               f.Controls.OfType(Of Button)().First().PerformClick()
+                               If cola.Count = 0 Then t.Dispose()
+                           End Sub
+        t.Start()
+    End Sub
+
+    Sub Pulsar(formulario As Form, manejador As String)
+        formulario.GetType.GetMethod(manejador, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(formulario, {Nothing, Nothing})
+    End Sub
+
+    Sub Esperar(hasta As Func(Of Boolean), Optional segundos As Integer = 20)
+        Dim fin = Date.Now.AddSeconds(segundos)
+        Do Until hasta() OrElse Date.Now > fin
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+End Module

@@ -7,15 +7,7 @@ Module Ayuda
         Return Global.DorvaDex.My.MyProject.Forms
     End Function
 
-    Sub Sql(texto As String)
-        Using bbdd As New MySqlConnection("server=db.example;user id=track;password=<password>;database=rfactor_control")
-            bbdd.Open()
-            Dim sql As New MySqlCommand(texto, bbdd)
-            sql.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Function Contar(texto As String) As Long
+    Function Sql(texto As String) As Object
         Using bbdd As New MySqlConnection("server=db.example;user id=track;password=<password>;database=rfactor_control")
             bbdd.Open()
             Return New MySqlCommand(texto, bbdd).ExecuteScalar()

@@ -82,8 +82,8 @@ Public Class VentanasTests
         Votar(Formularios.Form_Dia_Carrera.NO)
         Assert.Equal("sin elegir dia", Formularios.Form1.Label3.Text)
         Assert.Equal(Color.Red, Formularios.Form1.Label3.ForeColor)
-        Assert.Equal(3L, Contar("select count(*) from Dia_Carrera"))
-        Assert.Equal(0L, Contar("select count(*) from Dia_Carrera where Perfil = 'prueba'"))
+        Assert.Equal(3L, Sql("select count(*) from Dia_Carrera"))
+        Assert.Equal(0L, Sql("select count(*) from Dia_Carrera where Perfil = 'prueba'"))
     End Sub
 
     <Fact>

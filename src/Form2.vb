@@ -43,12 +43,9 @@ Public Class Form2
 
                 On Error GoTo 10
                 ' FileLen raises an error when ams.exe is missing, which jumps to label 10; this
-                ' is what rejects a folder without the game executable.
+                ' is what rejects a folder without the game executable. A database error jumps
+                ' there too, and the mod is then not listed.
                 If FileLen(RutaMod & "\ams.exe") > 0 Then
-                    ' List_Mods and List_Rutas stay parallel: item i of each is the same mod.
-                    List_Mods.Items.Add(NombreMod)
-                    List_Rutas.Items.Add(RutaMod)
-
                     ' The first mod for this user gets max(Id) + 1, or 1 when the table is empty
                     ' and max returns NULL, read as "". For example, max 7 gives 8. The Id is
                     ' saved under the BELTAZO key.
@@ -77,6 +74,9 @@ Public Class Form2
                     sql.Parameters.AddWithValue("@Puerto", CStr(PuertoMod))
                     sql.ExecuteNonQuery()
 
+                    ' List_Mods and List_Rutas stay parallel: item i of each is the same mod.
+                    List_Mods.Items.Add(NombreMod)
+                    List_Rutas.Items.Add(RutaMod)
                     Button2.Enabled = True
                     List_Mods.SelectedIndex = -1
                     List_Rutas.SelectedIndex = -1
@@ -87,7 +87,12 @@ Public Class Form2
                 Exit Sub
 
 10:
-                MsgBox("La ruta no es válida", vbExclamation)
+                If TypeOf Err.GetException Is IO.IOException Then
+                    MsgBox("La ruta no es válida", vbExclamation)
+                Else
+                    rst.Close()
+                    MsgBox(Err.Description, vbExclamation)
+                End If
                 On Error GoTo 0
             End If
         End If
@@ -136,7 +141,7 @@ Public Class Form2
             sql.Parameters.AddWithValue("@Nombre", List_Mods.SelectedItem)
             sql.ExecuteNonQuery()
             List_Mods.Items.Remove(List_Mods.SelectedItem)
-            List_Rutas.Items.Remove(List_Rutas.SelectedItem)
+            List_Rutas.Items.RemoveAt(List_Rutas.SelectedIndex)
 
             If List_Mods.Items.Count = 0 Then
                 Button2.Enabled = False

@@ -34,7 +34,7 @@ Public Class Form_Dia_Carrera
             Form1.Label3.ForeColor = Color.Black
         End If
 
-        ' The connection opened in Load stays open until this point.
+        ' The connection opened in Load stays open until this point, or until the form is disposed.
         bbdd.Close()
         Me.Close()
 
@@ -122,9 +122,13 @@ Public Class Form_Dia_Carrera
 
     End Sub
 
-    Private Sub Form_Dia_Carrera_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub Form_Dia_Carrera_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' This draws a separator between the day choices and SIN ASISTENCIA.
-        Me.CreateGraphics.DrawLine(Pens.Black, 35, 130, 160, 130)
+        e.Graphics.DrawLine(Pens.Black, 35, 130, 160, 130)
 
+    End Sub
+
+    Private Sub Form_Dia_Carrera_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        bbdd.Close()
     End Sub
 End Class

@@ -19,7 +19,7 @@ Public Class Form_update_datos
                 direccion = "http://www.updates.example/archivos/ams/datos.update" & contadorDatos & ".rar"
 
                 Dim webClient As New System.Net.WebClient
-                webClient.OpenRead(direccion)
+                webClient.OpenRead(direccion).Close()
                 Tamaño = CDbl(webClient.ResponseHeaders("Content-Length"))
                 ProgressBar1.Value = 0
                 ProgressBar1.Maximum = Tamaño
@@ -50,7 +50,7 @@ Public Class Form_update_datos
                 End If
 
                 direccion = "http://www.updates.example/archivos/ams/circuitos.update.rar"
-                cliente.OpenRead(direccion)
+                cliente.OpenRead(direccion).Close()
                 ProgressBar1.Value = 0
                 Tamaño = CDbl(cliente.ResponseHeaders("Content-Length"))
                 ProgressBar1.Maximum = Tamaño
@@ -75,7 +75,7 @@ Public Class Form_update_datos
         direccion = "http://www.updates.example/archivos/ams/datos.updateAMS.rar"
         Dim clientAMS As New System.Net.WebClient
 
-        clientAMS.OpenRead(direccion)
+        clientAMS.OpenRead(direccion).Close()
         Tamaño = CDbl(clientAMS.ResponseHeaders("Content-Length"))
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = Tamaño

@@ -35,7 +35,7 @@ Public Class LoginForm1
             Label1.Visible = True
 
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\BELTAZO", "username", UsernameTextBox.Text)
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\BELTAZO", "password", PasswordTextBox.Text)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\BELTAZO", "password", Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(PasswordTextBox.Text), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
 
             rst.Close()
             bbdd.Close()
@@ -53,7 +53,7 @@ Public Class LoginForm1
 
         Dim Comprobador_Instalar_MySQL As New Process
 
-        If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\MySQL AB\MySQL Connector/Net", "Version", 0) = 0 And My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\MySQL AB\MySQL Connector/Net", "Version", 0) = 0 Then
+        If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\MySQL AB\MySQL Connector/Net", "Version", Nothing) Is Nothing And My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\MySQL AB\MySQL Connector/Net", "Version", Nothing) Is Nothing Then
             ' instalar mysql connector
 
             Try
@@ -69,7 +69,7 @@ Public Class LoginForm1
             End Try
 
             ' Compruebo si la instalacion ha tenido lugar, de no ser así muestro mensaje y cierro la aplicación
-            If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\MySQL AB\MySQL Connector/Net", "Version", 0) = 0 And My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\MySQL AB\MySQL Connector/Net", "Version", 0) = 0 Then
+            If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\MySQL AB\MySQL Connector/Net", "Version", Nothing) Is Nothing And My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\MySQL AB\MySQL Connector/Net", "Version", Nothing) Is Nothing Then
                 MsgBox("Ha ocurrido un error en la instalación:" & vbNewLine & vbNewLine & "- No ha sido posible instalar el conector MySQL", MsgBoxStyle.Critical)
                 End
             End If
@@ -87,7 +87,9 @@ Public Class LoginForm1
         Comprobar_mysql_instalado()
 
         UsernameTextBox.Text = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\BELTAZO", "username", "")
-        PasswordTextBox.Text = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\BELTAZO", "password", "")
+        Dim password = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\BELTAZO", "password", "")
+        If TypeOf password Is Byte() Then password = System.Text.Encoding.UTF8.GetString(Security.Cryptography.ProtectedData.Unprotect(password, Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+        PasswordTextBox.Text = password
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
@@ -148,7 +150,11 @@ Public Class LoginForm1
             cliente_SMTP.Send(mensaje_email)
 
             mensaje_email.Dispose()
-            MsgBox("Se ha enviado la contraseña a su dirección de correo", MsgBoxStyle.Information, "Control MelneRen")
+            If Err.Number = 0 Then
+                MsgBox("Se ha enviado la contraseña a su dirección de correo", MsgBoxStyle.Information, "Control MelneRen")
+            Else
+                mostrar_info("no se ha podido enviar el email")
+            End If
             On Error GoTo 0
 
         End If
@@ -219,6 +225,7 @@ Public Class LoginForm1
     End Sub
 
     Private Sub mostrar_info(ByVal mensaje As String)
+        Label1.ForeColor = Color.Red
         Label1.Text = mensaje
         Label1.Visible = True
         Timer1.Enabled = True
@@ -228,6 +235,7 @@ Public Class LoginForm1
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 
         Timer2.Enabled = False
+        Cursor = Cursors.Default
         Form1.Show()
 
     End Sub

@@ -14,7 +14,7 @@ Module Ayuda
         End Using
     End Function
 
-    ' Answers each modal window (InputBox, MsgBox) that opens, in turn: its text box takes the answer, then its first button.
+    ' Answers each modal window (InputBox, MsgBox, Form3, the folder dialog) that opens, in turn: its text box, list or folder tree takes the answer, then, unless that closed it, its accept or first button.
     Sub Responder(ParamArray respuestas As String())
         Dim cola As New Queue(Of String)(respuestas)
         Dim t As New Timer With {.Interval = 300}
@@ -25,7 +25,15 @@ Module Ayuda
                                For Each caja In f.Controls.OfType(Of TextBox)()
                                    caja.Text = texto
                                Next
-                               f.Controls.OfType(Of Button)().First().PerformClick()
+                               For Each lista In f.Controls.OfType(Of ListBox)()
+                                   lista.SelectedItem = texto
+                               Next
+                               For Each arbol In f.Controls.OfType(Of TreeView)()
+                                   Dim dialogo = arbol.GetType.GetField("parentDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(arbol)
+                                   dialogo.GetType.GetField("selectedPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(dialogo, texto)
+                                   f.DialogResult = DialogResult.OK
+                               Next
+                               If f.DialogResult = DialogResult.None Then Call If(f.AcceptButton, f.Controls.OfType(Of Button)().First()).PerformClick()
                                If cola.Count = 0 Then t.Dispose()
                            End Sub
         t.Start()

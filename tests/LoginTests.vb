@@ -24,7 +24,14 @@ Public Class LoginTests
         My.Computer.Registry.SetValue(BELTAZO, "username", "prueba")
         My.Computer.Registry.SetValue(BELTAZO, "password", "clave")
 
-        login.Show()
+        ' The connector's dotted version is read in any language, as on an English Windows.
+        Dim idioma = Globalization.CultureInfo.CurrentCulture
+        Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            login.Show()
+        Finally
+            Globalization.CultureInfo.CurrentCulture = idioma
+        End Try
 
         Assert.NotNull(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\MySQL AB\MySQL Connector/Net", "Version", Nothing))
         Assert.Equal("prueba", login.UsernameTextBox.Text)
@@ -47,7 +54,11 @@ Public Class LoginTests
         login.OK.PerformClick()
         login.Timer2.Enabled = False
         Assert.Equal("login correcto", login.Label1.Text)
-        Assert.Equal("clave", My.Computer.Registry.GetValue(BELTAZO, "password", ""))
+        Assert.IsType(Of Byte())(My.Computer.Registry.GetValue(BELTAZO, "password", ""))
+        Using otro As New LoginForm1
+            otro.Show()
+            Assert.Equal("clave", otro.PasswordTextBox.Text)
+        End Using
     End Sub
 
     <Fact>
@@ -70,8 +81,16 @@ Public Class LoginTests
         Assert.Equal("datos incorrectos", login.Label1.Text)
         Assert.Equal(antes, IO.Directory.GetFiles(Correo).Length)
 
-        Responder("prueba@liga.example", "")
+        ' A mail that can't be sent is not reported as sent.
+        Sql("replace into usuarios values ('sincorreo', 'clave', 'sincorreo.liga.example')")
+        Mostrar("sincorreo", "")
+        Responder("sincorreo.liga.example", "prueba@liga.example", "")
         Pulsar(login, "LinkLabel1_LinkClicked")
+        Assert.Equal("no se ha podido enviar el email", login.Label1.Text)
+
+        Mostrar("prueba", "")
+        Pulsar(login, "LinkLabel1_LinkClicked")
+        Assert.Equal(antes + 1, IO.Directory.GetFiles(Correo).Length)
         Dim mensaje = IO.File.ReadAllText(IO.Directory.GetFiles(Correo).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last())
         Assert.Contains("To: prueba@liga.example", mensaje)
         Assert.Contains(Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("Su contraseña es: clave")), mensaje)

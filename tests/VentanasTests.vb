@@ -13,7 +13,7 @@ Public Class VentanasTests
         al.WaitForExit()
         IO.Directory.CreateDirectory(Otra)
         IO.File.Copy(IO.Path.Combine(Carpeta, "ams.exe"), IO.Path.Combine(Otra, "ams.exe"), True)
-        Sql("delete from Mods where Id = 9001")
+        Sql("delete from Mods where Id in (9001, 9002)")
         Sql("insert into Mods values (9001, 'Formula 1 - 2018', '" & Carpeta & "', '34597'), (9001, 'Otro', '" & Otra & "', '1')")
         Sql("replace into Dia_Carrera values ('prueba', 'Domingo')")
         My.Computer.Registry.SetValue(BELTAZO, "username", "prueba")
@@ -51,6 +51,16 @@ Public Class VentanasTests
         Formularios.Form2.Show()
         Assert.Equal({"Formula 1 - 2018", "Otro"}, Formularios.Form2.List_Mods.Items.Cast(Of String))
         Assert.Equal({Carpeta, Otra}, Formularios.Form2.List_Rutas.Items.Cast(Of String))
+        Formularios.Form2.Dispose()
+
+        ' The database drops the connection before a mod is added: it is not listed as saved.
+        Formularios.Form1.Id = 9002
+        Formularios.Form2.Show()
+        Sql("kill " & CType(Formularios.Form2.GetType.GetField("bbdd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Formularios.Form2), MySqlConnection).ServerThread)
+        Responder("Formula 1 - 2018", Carpeta, "")
+        Pulsar(Formularios.Form2, "Button3_Click")
+        Assert.Empty(Formularios.Form2.List_Mods.Items)
+        Assert.False(Formularios.Form2.Button2.Enabled)
         Formularios.Form2.Dispose()
     End Sub
 

@@ -47,8 +47,7 @@ Public Class Form2
                 ' there too, and the mod is then not listed.
                 If FileLen(RutaMod & "\ams.exe") > 0 Then
                     ' The first mod for this user gets max(Id) + 1, or 1 when the table is empty
-                    ' and max returns NULL, read as "". For example, max 7 gives 8. The Id is
-                    ' saved under the BELTAZO key.
+                    ' and max returns NULL, read as "". The Id is saved under the BELTAZO key.
                     If Form1.Id = Nothing Then
                         sql.CommandText = "Select max(Id) from Mods"
 

@@ -87,9 +87,8 @@ Public Class Form_Dia_Carrera
         'Votos Totales
         Votos_Tot = Votos_Dom + Votos_Lun + Votos_Ind
         'Dimensiono el Progressbar
+        ' Maximum is set before Value because Value must stay within Minimum and Maximum.
         Bar_Dom.Maximum = Votos_Tot
-        ' Maximum is set before Value because Value must stay within Minimum and Maximum. For
-        ' example, 3, 2 and 1 votes give a Maximum of 6.
         Bar_Lun.Maximum = Votos_Tot
         Bar_Ind.Maximum = Votos_Tot
         Bar_Dom.Value = Votos_Dom

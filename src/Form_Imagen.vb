@@ -7,7 +7,7 @@ Public Class Form_Imagen
 
     Private Sub Form_Imagen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If PictureBox1.Width > 1000 Then
-            ' Keeps the aspect ratio: 2000x1200 becomes 1000x600.
+            ' Keeps the aspect ratio.
             x = (PictureBox1.Height * 1000) / PictureBox1.Width
             ' Needed so the image fills the smaller box.
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage

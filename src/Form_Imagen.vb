@@ -1,5 +1,5 @@
 Public Class Form_Imagen
-    Dim x As Integer
+    Dim Alto As Integer
     Private Sub Form_Imagen_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         MyBase.Dispose()
 
@@ -8,11 +8,11 @@ Public Class Form_Imagen
     Private Sub Form_Imagen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If PictureBox1.Width > 1000 Then
             ' Keeps the aspect ratio.
-            x = (PictureBox1.Height * 1000) / PictureBox1.Width
+            Alto = (PictureBox1.Height * 1000) / PictureBox1.Width
             ' Needed so the image fills the smaller box.
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             PictureBox1.Width = 1000
-            PictureBox1.Height = x
+            PictureBox1.Height = Alto
             Me.CenterToScreen()
         End If
 
